@@ -1,0 +1,82 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.IO
+Imports Microsoft.VisualBasic.Compatibility
+
+Module moduleCommon
+
+    Public Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Int32)
+
+    Private Declare Ansi Function SHGetSpecialFolderPath Lib "Shell32" Alias "SHGetSpecialFolderPathA" (ByVal hWnd As Integer, ByVal lpPath As String, ByVal nFolder As Integer, ByVal fCreate As Boolean) As Boolean
+    Private Const CSIDL_COMMON_DESKTOPDIRECTORY As Short = &H19S
+    Private Const CSIDL_DESKTOPDIRECTORY As Integer = &H10
+
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+
+    '************************************
+    '★シートネームを入れる構造体（文字列配列）(文字列）
+    Structure diffsheetname_type
+        Dim sheet1 As String
+        Dim sheet2 As String
+    End Structure
+    ''' <summary>
+    ''' Pairs sheet numbers from the two workbooks, with a sheet name kept alongside.
+    ''' </summary>
+    Structure diffsheetno_type
+        Dim sheet1 As Short
+        Dim sheet2 As Short
+        Dim sheetName As String ' #2013
+    End Structure
+
+
+    Public Function fileOpenDialog(ByRef getfile As String) As Boolean
+
+        Const extstr As String = "Excelﾌｧｲﾙ (*.xls)|*.xls"
+
+        On Error GoTo Err_proce
+        ' The result stays True for every outcome except error 32755, which returns False.
+        fileOpenDialog = True
+
+
+        With formMain.CommonDialog1Open
+            .Filter = extstr
+            .FilterIndex = 4
+            .ShowDialog()
+            getfile = New DirectoryInfo(.FileName).Name
+            getfile = .FileName
+        End With
+        Exit Function
+
+Err_proce:
+        If Err.Number = 32755 Then
+            fileOpenDialog = False
+            Exit Function
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Asks for the per-user desktop folder (CSIDL_DESKTOPDIRECTORY), and returns Nothing if the
+    ''' call fails.
+    ''' </summary>
+    Public Function GetCommonDesktopDir() As String
+        Dim szPath As New VB6.FixedLengthString(256)
+        Dim returnString As String
+        Dim nullChar As Short
+
+        If SHGetSpecialFolderPath(0, szPath.Value, CSIDL_DESKTOPDIRECTORY, False) = True Then
+
+            ' The path ends at the first Chr(0); the rest of the buffer is padding.
+            nullChar = InStr(szPath.Value, Chr(0))
+            returnString = Left(szPath.Value, nullChar - 1)
+        End If
+
+        GetCommonDesktopDir = returnString
+    End Function
+    Public Function getFileName(ByRef str_Renamed As String) As String
+        ' Returns the text after the last backslash, e.g. "C:\work\a.xls" gives "a.xls"; with no
+        ' backslash the whole string is returned.
+        getFileName = Mid(str_Renamed, InStrRev(str_Renamed, "\") + 1, Len(str_Renamed) - InStrRev(str_Renamed, "\"))
+    End Function
+
+End Module
