@@ -61,6 +61,7 @@ namespace CREATOROCXLib
     /// Each style sits in the top byte with the low 24 bits zero. The value is the style number
     /// shifted left by 24, so lsThick = 2 &lt;&lt; 24 = 0x2000000 and lsMidChains = 13 &lt;&lt; 24.
     /// lsDefault and lsNone are both 0.
+    /// A style can be ORed with a value held in the lower bits without overlap.
     /// </summary>
     public enum XLLINESTYLE
     {
@@ -196,6 +197,8 @@ namespace CREATOROCXLib
     }
 
     /// <summary>
+    /// Values are grouped in ranges: file and book errors from 1 to 8, edit errors from 20, data
+    /// errors from 31, memory errors at 40 and 41, then 50 and 100.
     /// Values are written in both decimal and hex. errLength to errBreakCount are 31 to 38, with 35
     /// for errNoData, and errMemory1 and errMemory2 are 40 and 41. The gaps at 9 to 19, 25 to 30,
     /// 39 and 42 to 49 have no names, so an Error event can carry a code that ToString shows only
@@ -556,6 +559,11 @@ namespace CREATOROCXLib
         public virtual extern void FuncV(
             [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string pStr,
             [System.Runtime.InteropServices.Optional] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object Ans);
+
+        /// <summary>
+        /// The Error event of _ExcelCrtEvents_Event, served through _ExcelCrtEvents_EventProvider.
+        /// </summary>
+        public virtual extern event _ExcelCrtEvents_ErrorEventHandler Error;
     }
 
     /// <summary>

@@ -135,7 +135,7 @@ namespace CREATOROCXLib
 		}
 		public void Dispose()
 		{
-			this.Finalize();
+			this.Cleanup();
 			System.GC.SuppressFinalize(this);
 		}
 	}
@@ -240,197 +240,22 @@ namespace CREATOROCXLib
 		void FuncV([In, MarshalAs(UnmanagedType.BStr)] string pStr, [Optional, MarshalAs(UnmanagedType.Struct)] object Ans);
 	}
 
-	public enum XLBOXTYPE
+	/// <summary>
+	/// The control's coclass interface: the methods of IExcelCrtOcx with the Error event of
+	/// _ExcelCrtEvents_Event; "new Xls()" creates XlsClass.
+	/// </summary>
+	[ComImport, Guid("D9041482-0F3D-11D1-835E-00000E4967E3"), CoClass(typeof(XlsClass))]
+	public interface Xls : IExcelCrtOcx, _ExcelCrtEvents_Event
 	{
-		btBox,
-		btLtc,
-		btOver,
-		btUnder,
-		btLeft,
-		btRight
-	}
-
-	public enum XLCOLOR
-	{
-		xcDefault,
-		xcBlack = 8,
-		xcWhite,
-		xcRed,
-		xcGreen,
-		xcBlue,
-		xcYellow,
-		xcPink,
-		xcCyan
 	}
 
 	/// <summary>
-	/// Values are grouped in ranges: file and book errors from 1 to 8, edit errors from 20, data
-	/// errors from 31, memory errors at 40 and 41, then 50 and 100; errDontOpen is declared late
-	/// but its value is 1.
+	/// The Error event sourced from _ExcelCrtEvents; _ExcelCrtEvents_EventProvider connects each
+	/// handler to the control's connection point.
 	/// </summary>
-	public enum XLERROR
+	[ComEventInterface(typeof(_ExcelCrtEvents), typeof(_ExcelCrtEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+	public interface _ExcelCrtEvents_Event
 	{
-		errClear = 20,
-		errCopy,
-		errPaste,
-		errInsert,
-		errDelete,
-		errLength = 0x1f,
-		errLocate,
-		errAttr,
-		errParam,
-		errNoData,
-		errEndOfData,
-		errVerPoint,
-		errBreakCount,
-		errMemory1 = 40,
-		errMemory2,
-		errOther = 50,
-		errFunction = 100,
-		errDontOpen = 1,
-		errFileHandle,
-		errNotOpen,
-		errSheetNo,
-		errWrite,
-		errAction,
-		errDataCat,
-		errErrorValue
-	}
-
-	/// <summary>
-	/// xsDefault and xsNormal are both 0; the other values are single bits, so styles can be ORed,
-	/// for example bold with italic gives 3.
-	/// </summary>
-	public enum XLFONTSTYLE
-	{
-		xsDefault,
-		xsNormal = 0,
-		xsBold = 1,
-		xsItalic = 2,
-		xsStrike = 4,
-		xsUp = 8,
-		xsDown = 0x10
-	}
-
-	public enum XLFONTULINE
-	{
-		fuDefault,
-		fuNone = 0,
-		fuNormal = 1,
-		fuDouble = 2
-	}
-
-	/// <summary>
-	/// Line styles sit in the top byte, so a style can be ORed with a value held in the lower bits
-	/// without overlap.
-	/// </summary>
-	public enum XLLINESTYLE
-	{
-		lsDefault,
-		lsNone = 0,
-		lsNormal = 0x1000000,
-		lsThick = 0x2000000,
-		lsBroken = 0x3000000,
-		lsDot = 0x4000000,
-		lsThick2 = 0x5000000,
-		lsDouble = 0x6000000,
-		lsSlender = 0x7000000,
-		lsMidBroken = 0x8000000,
-		lsSlnChain1 = 0x9000000,
-		lsMidChain1 = 0xa000000,
-		lsSlnChain2 = 0xb000000,
-		lsMidChain2 = 0xc000000,
-		lsMidChains = 0xd000000
-	}
-
-	/// <summary>
-	/// Landscape is 0 and portrait is 2; 1 is not defined.
-	/// </summary>
-	public enum XLORIENT
-	{
-		orLandscape,
-		orPortrait = 2
-	}
-
-	public enum XLPAPERSIZE
-	{
-		psLetter = 1,
-		psRejoer = 3,
-		psRegal = 5,
-		psExecutive = 7,
-		psA3 = 8,
-		psA4 = 9,
-		psA5 = 11,
-		psB4 = 12,
-		psB5 = 13
-	}
-
-	/// <summary>
-	/// Pattern values also use the top byte, from 0x01 to 0x12.
-	/// </summary>
-	public enum XLPATTERN
-	{
-		pn01 = 0x1000000,
-		pn02 = 0x2000000,
-		pn03 = 0x3000000,
-		pn04 = 0x4000000,
-		pn05 = 0x5000000,
-		pn06 = 0x6000000,
-		pn07 = 0x7000000,
-		pn08 = 0x8000000,
-		pn09 = 0x9000000,
-		pn10 = 0xa000000,
-		pn11 = 0xb000000,
-		pn12 = 0xc000000,
-		pn13 = 0xd000000,
-		pn14 = 0xe000000,
-		pn15 = 0xf000000,
-		pn16 = 0x10000000,
-		pn17 = 0x11000000,
-		pn18 = 0x12000000
-	}
-
-	public enum XLPOINT
-	{
-		xlMaxPoint,
-		xlEndPoint
-	}
-
-	public enum XLPOSHORZ
-	{
-		phNormal = 20,
-		phLeft = 0x15,
-		phCenter = 0x16,
-		phRight = 0x17,
-		phLoop = 0x18,
-		phBothEven = 0x19,
-		phSelCenter = 0x1a,
-		phEven = 0x1b
-	}
-
-	public enum XLPOSTURN
-	{
-		ptHorz = 100,
-		ptVert = 0x65,
-		ptRvTurn90 = 0x66,
-		ptTurn90 = 0x67
-	}
-
-	public enum XLPOSVERT
-	{
-		pvUp,
-		pvCenter,
-		pvDown,
-		pvBothEven,
-		pvEven
-	}
-
-	public enum XLVER
-	{
-		ver95 = 0x5f,
-		ver97 = 0x61,
-		ver2000 = 0x7d0,
-		ver2002 = 0x7d2,
-		ver2003 = 0x7d3
+		event _ExcelCrtEvents_ErrorEventHandler Error;
 	}
 }

@@ -20,6 +20,8 @@ Option Explicit On
 	Private components As System.ComponentModel.IContainer
 	Public ToolTip1 As System.Windows.Forms.ToolTip
 	Public WithEvents _Command1_3 As System.Windows.Forms.Button
+	Public WithEvents _Command1_1 As System.Windows.Forms.Button
+	Public WithEvents _Command1_0 As System.Windows.Forms.Button
 	Public WithEvents _Combo1_1 As System.Windows.Forms.ComboBox
 	Public WithEvents _Combo1_0 As System.Windows.Forms.ComboBox
 	Public CommonDialog1Open As System.Windows.Forms.OpenFileDialog
@@ -46,6 +48,8 @@ Option Explicit On
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(formMain))
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me._Command1_3 = New System.Windows.Forms.Button
+        Me._Command1_1 = New System.Windows.Forms.Button
+        Me._Command1_0 = New System.Windows.Forms.Button
         Me._Combo1_1 = New System.Windows.Forms.ComboBox
         Me._Combo1_0 = New System.Windows.Forms.ComboBox
         Me.CommonDialog1Open = New System.Windows.Forms.OpenFileDialog
@@ -88,6 +92,34 @@ Option Explicit On
         Me._Command1_3.TabIndex = 10
         Me._Command1_3.Text = "Difference !"
         Me._Command1_3.UseVisualStyleBackColor = False
+        '
+        '_Command1_1
+        '
+        Me._Command1_1.BackColor = System.Drawing.SystemColors.Control
+        Me._Command1_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._Command1_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Command1.SetIndex(Me._Command1_1, CType(1, Short))
+        Me._Command1_1.Location = New System.Drawing.Point(7, 88)
+        Me._Command1_1.Name = "_Command1_1"
+        Me._Command1_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._Command1_1.Size = New System.Drawing.Size(75, 22)
+        Me._Command1_1.TabIndex = 13
+        Me._Command1_1.Text = "参照..."
+        Me._Command1_1.UseVisualStyleBackColor = True
+        '
+        '_Command1_0
+        '
+        Me._Command1_0.BackColor = System.Drawing.SystemColors.Control
+        Me._Command1_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._Command1_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Command1.SetIndex(Me._Command1_0, CType(0, Short))
+        Me._Command1_0.Location = New System.Drawing.Point(7, 29)
+        Me._Command1_0.Name = "_Command1_0"
+        Me._Command1_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._Command1_0.Size = New System.Drawing.Size(75, 22)
+        Me._Command1_0.TabIndex = 12
+        Me._Command1_0.Text = "参照..."
+        Me._Command1_0.UseVisualStyleBackColor = True
         '
         '_Combo1_1
         '
@@ -249,6 +281,8 @@ Option Explicit On
         Me.ClientSize = New System.Drawing.Size(645, 199)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me._Command1_3)
+        Me.Controls.Add(Me._Command1_1)
+        Me.Controls.Add(Me._Command1_0)
         Me.Controls.Add(Me._Combo1_1)
         Me.Controls.Add(Me._Combo1_0)
         Me.Controls.Add(Me.Text2)

@@ -42,7 +42,7 @@ Module moduleCommon
         With formMain.CommonDialog1Open
             .Filter = extstr
             .FilterIndex = 4
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Err.Raise(32755)
             getfile = New DirectoryInfo(.FileName).Name
             getfile = .FileName
         End With
@@ -74,9 +74,9 @@ Err_proce:
         GetCommonDesktopDir = returnString
     End Function
     Public Function getFileName(ByRef str_Renamed As String) As String
-        ' Returns the text after the last backslash, e.g. "C:\work\a.xls" gives "a.xls"; with no
-        ' backslash the whole string is returned.
-        getFileName = Mid(str_Renamed, InStrRev(str_Renamed, "\") + 1, Len(str_Renamed) - InStrRev(str_Renamed, "\"))
+        ' Returns the text after the last "\" or "/", e.g. "C:\work\a.xls" and "/tmp/in/a.xls" give
+        ' "a.xls"; with neither the whole string is returned.
+        getFileName = Mid(str_Renamed, Math.Max(InStrRev(str_Renamed, "\"), InStrRev(str_Renamed, "/")) + 1)
     End Function
 
 End Module
