@@ -151,25 +151,26 @@ Namespace ExcelCreator
 
         Public ReadOnly Property Attr() As CellAttr
             Get
-                Return New CellAttr(book, x, y)
+                Return New CellAttr(Me)
             End Get
         End Property
+
+        Friend Sub SetFill(ByVal color As xlColor)
+            book.SetFill(x, y, color)
+        End Sub
     End Class
 
     Public Class CellAttr
-        Private ReadOnly book As Book
-        Private ReadOnly x, y As Integer
+        Private ReadOnly cell As CellPos
 
-        Friend Sub New(ByVal book As Book, ByVal x As Integer, ByVal y As Integer)
-            Me.book = book
-            Me.x = x
-            Me.y = y
+        Friend Sub New(ByVal cell As CellPos)
+            Me.cell = cell
         End Sub
 
         ''' <summary>xcYellow fills the cell solid yellow, xcDefault clears its fill.</summary>
         Public WriteOnly Property BackColor() As xlColor
             Set(ByVal value As xlColor)
-                book.SetFill(x, y, value)
+                cell.SetFill(value)
             End Set
         End Property
     End Class
