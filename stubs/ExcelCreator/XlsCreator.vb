@@ -132,8 +132,7 @@ Namespace ExcelCreator
         ''' <summary>The cell's number, text or boolean; Nothing when it is empty.</summary>
         Public ReadOnly Property Value() As Object
             Get
-                Dim row As IRow = book.Sheet.GetRow(y)
-                Dim cell As ICell = If(row Is Nothing, Nothing, row.GetCell(x))
+                Dim cell As ICell = book.GetCell(x, y)
                 If cell Is Nothing Then Return Nothing
                 Dim type As CellType = cell.CellType
                 If type = CellType.Formula Then type = cell.CachedFormulaResultType
@@ -197,14 +196,18 @@ Namespace ExcelCreator
             End Get
         End Property
 
+        ''' <summary>The cell at column x, row y of the selected sheet; Nothing when it was never made.</summary>
+        Public Function GetCell(ByVal x As Integer, ByVal y As Integer) As ICell
+            Dim row As IRow = Sheet.GetRow(y)
+            Return If(row Is Nothing, Nothing, row.GetCell(x))
+        End Function
+
         ''' <summary>Gives the cell its style with the fill changed; its other formatting stays.</summary>
         Public Sub SetFill(ByVal x As Integer, ByVal y As Integer, ByVal color As xlColor)
-            Dim row As IRow = Sheet.GetRow(y)
-            Dim cell As ICell = If(row Is Nothing, Nothing, row.GetCell(x))
+            Dim cell As ICell = GetCell(x, y)
             If cell Is Nothing Then
                 If color = xlColor.xcDefault Then Return
-                If row Is Nothing Then row = Sheet.CreateRow(y)
-                cell = row.CreateCell(x)
+                cell = If(Sheet.GetRow(y), Sheet.CreateRow(y)).CreateCell(x)
             End If
             If color = xlColor.xcDefault And cell.CellStyle.FillPattern = FillPattern.NoFill Then Return
             Dim key As String = cell.CellStyle.Index & "," & color
