@@ -176,7 +176,7 @@ Friend Class formMain
 				Xls1.SelectBook((book2))
 				data2 = Xls1.Pos(colnum, rownum).Value
 
-				If data1 <> data2 Then
+				If Not Equals(data1, data2) Then
 					Xls1.SelectBook((book1))
 					Xls1.Pos(colnum, rownum).Attr.BackColor = ExcelCreator.xlColor.xcYellow
 					' Because flag is set after the first difference, each sheet is renamed only
@@ -284,6 +284,7 @@ Friend Class formMain
 		'中身比較
 
 		For sheetnum = 0 To UBound(dno)
+			If dno(sheetnum).sheetName = "" Then Continue For
 			Xls1.SelectBook((bname1))
 			Xls1.SheetNo = dno(sheetnum).sheet1
 			Xls1.SelectBook((bname2))
@@ -330,7 +331,7 @@ Friend Class formMain
 					Xls1.SelectBook((bname2))
 					data2 = Xls1.Pos(colnum, rownum).Value
 
-					If data1 <> data2 Then
+					If Not Equals(data1, data2) Then
 						Xls1.SelectBook((bname1))
 						Xls1.Pos(colnum, rownum).Attr.BackColor = ExcelCreator.xlColor.xcYellow
 						If flag = False Then Xls1.SheetName = "diff_" & dno(sheetnum).sheetName

@@ -81,7 +81,7 @@ Public Class FormMainTests
     <Fact>
     Public Sub ComparingTheChosenSheetsMarksTheDifferingCellsInBothCopies()
         MakeBook(a, "Sheet1=1", "Data=1,x;2,y;*3,z")
-        MakeBook(b, "Sheet1=1", "Data=1,x;5,y;*3,z,extra")
+        MakeBook(b, "Sheet1=1", "Data=1,4;5,y;*3,z,extra")
         OpenMain()
         Drop(main.Text1, a)
         Drop(main.Text2, b)
@@ -100,7 +100,7 @@ Public Class FormMainTests
         For number As Integer = 1 To 2
             Dim copy = ReadBook(Me.Copy(number, If(number = 1, a, b)))
             Assert.Equal({"Sheet1", "diff_Data"}, SheetNames(copy))
-            Assert.Equal({"0,1", "2,2"}, YellowCells(copy.GetSheetAt(1)))
+            Assert.Equal({"1,0", "0,1", "2,2"}, YellowCells(copy.GetSheetAt(1)))
             Assert.Equal(1, copy.ActiveSheetIndex)
         Next
         Assert.Equal({"0,2"}, YellowCells(ReadBook(a).GetSheetAt(1)))
@@ -141,8 +141,8 @@ Public Class FormMainTests
 
     <Fact>
     Public Sub ComparingEverySheetOfTheSameNameRenamesOnlyTheSheetsThatDiffer()
-        MakeBook(a, "S1=1,2", "S2=a;b")
-        MakeBook(b, "S2=a;c", "S1=1,2")
+        MakeBook(a, "S1=1,2", "S2=a;b", "Notes=1")
+        MakeBook(b, "S2=1;c", "S1=1,2", "Other=2")
         OpenMain()
         Drop(main.Text1, a)
         Drop(main.Text2, b)
@@ -155,11 +155,10 @@ Public Class FormMainTests
 
         Dim copy1 = ReadBook(Copy(1, a))
         Dim copy2 = ReadBook(Copy(2, b))
-        Assert.Equal({"S1", "diff_S2"}, SheetNames(copy1))
-        Assert.Equal({"diff_S2", "S1"}, SheetNames(copy2))
-        Assert.Empty(YellowCells(copy1.GetSheetAt(0)))
-        Assert.Equal({"0,1"}, YellowCells(copy1.GetSheetAt(1)))
-        Assert.Equal({"0,1"}, YellowCells(copy2.GetSheetAt(0)))
+        Assert.Equal({"S1", "diff_S2", "Notes"}, SheetNames(copy1))
+        Assert.Equal({"diff_S2", "S1", "Other"}, SheetNames(copy2))
+        Assert.Equal({"", "0,0 0,1", ""}, Enumerable.Range(0, 3).Select(Function(i) String.Join(" ", YellowCells(copy1.GetSheetAt(i)))))
+        Assert.Equal({"0,0 0,1", "", ""}, Enumerable.Range(0, 3).Select(Function(i) String.Join(" ", YellowCells(copy2.GetSheetAt(i)))))
     End Sub
 
     <Fact>
