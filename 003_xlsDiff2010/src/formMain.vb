@@ -137,12 +137,17 @@ Friend Class formMain
 		Xls1.SelectBook((book2))
 		maxSize2 = Xls1.MaxData(0)
 
-		' A Width of -1 means the selected sheet has no data, and the comparison stops.
+		' A Width of -1 means the selected sheet has no data, and the comparison stops with both
+		' books closed unsaved.
 		If maxSize1.Width = -1 Then
 			MsgBox("Excelその1の指定ｼｰﾄにはﾃﾞｰﾀがありません　　　　　", MsgBoxStyle.Exclamation)
+			Xls1.CloseBookEx(False, book1)
+			Xls1.CloseBookEx(False, book2)
 			Exit Sub
 		ElseIf maxSize2.Width = -1 Then
 			MsgBox("Excelその2の指定ｼｰﾄにはﾃﾞｰﾀがありません　　　　　", MsgBoxStyle.Exclamation)
+			Xls1.CloseBookEx(False, book1)
+			Xls1.CloseBookEx(False, book2)
 			Exit Sub
 		End If
 
@@ -166,9 +171,13 @@ Friend Class formMain
 		For colnum = 0 To maxcol
 			For rownum = 0 To maxrow
 				' DoEvents lets a click on the Cancel caption set cancelDiff while the scan is
-				' running. It is checked before each cell.
+				' running. It is checked before each cell, and a stop closes both books unsaved.
 				System.Windows.Forms.Application.DoEvents()
-				If cancelDiff Then Exit Sub
+				If cancelDiff Then
+					Xls1.CloseBookEx(False, book1)
+					Xls1.CloseBookEx(False, book2)
+					Exit Sub
+				End If
 				ToolStripStatusLabel1.Text = "Checking ... " & count & " / " & (maxcol + 1) * (maxrow + 1)
 				Xls1.SelectBook((book1))
 				data1 = Xls1.Pos(colnum, rownum).Value
@@ -300,10 +309,10 @@ Friend Class formMain
 			On Error GoTo 0
 			If maxSize1.Width = -1 Then
 				MsgBox("Excelその1の指定ｼｰﾄにはﾃﾞｰﾀがありません　　　　　", MsgBoxStyle.Exclamation)
-				Exit Sub
+				Continue For
 			ElseIf maxSize2.Width = -1 Then
 				MsgBox("Excelその2の指定ｼｰﾄにはﾃﾞｰﾀがありません　　　　　", MsgBoxStyle.Exclamation)
-				Exit Sub
+				Continue For
 			End If
 
 			If maxSize1.Width < maxSize2.Width Then
@@ -323,7 +332,11 @@ Friend Class formMain
 			For colnum = 0 To maxcol
 				For rownum = 0 To maxrow
 					System.Windows.Forms.Application.DoEvents()
-					If cancelDiff Then Exit Sub
+					If cancelDiff Then
+						Xls1.CloseBookEx(False, bname1)
+						Xls1.CloseBookEx(False, bname2)
+						Exit Sub
+					End If
 					ToolStripStatusLabel1.Text = "Checking ... " & count & " / " & (maxcol + 1) * (maxrow + 1)
 					Xls1.SelectBook((bname1))
 					data1 = Xls1.Pos(colnum, rownum).Value
@@ -404,7 +417,7 @@ Friend Class formMain
 		Dim s() As String = CType(e.Data.GetData(System.Windows.Forms.DataFormats.FileDrop), String())
 		
 		' Only a drop of exactly one file is accepted.
-		If s.Length <> 1 Then
+		If s Is Nothing OrElse s.Length <> 1 Then
 			Return
 		End If
 		
@@ -424,7 +437,7 @@ Friend Class formMain
 		
 		Dim s() As String = CType(e.Data.GetData(System.Windows.Forms.DataFormats.FileDrop), String())
 		
-		If s.Length <> 1 Then
+		If s Is Nothing OrElse s.Length <> 1 Then
 			Return
 		End If
 		

@@ -35,8 +35,8 @@ Module moduleCommon
         Const extstr As String = "Excelﾌｧｲﾙ (*.xls)|*.xls"
 
         On Error GoTo Err_proce
-        ' The result stays True for every outcome except error 32755, which returns False.
-        fileOpenDialog = True
+        ' The result is True only once a file is chosen; a cancel (error 32755) or any other error
+        ' leaves it False.
 
 
         With formMain.CommonDialog1Open
@@ -45,6 +45,7 @@ Module moduleCommon
             If .ShowDialog() <> DialogResult.OK Then Err.Raise(32755)
             getfile = New DirectoryInfo(.FileName).Name
             getfile = .FileName
+            fileOpenDialog = True
         End With
         Exit Function
 

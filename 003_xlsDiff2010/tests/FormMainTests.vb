@@ -37,13 +37,21 @@ Public Class FormMainTests
     End Sub
 
     Private Sub Drop(ByVal box As TextBox, ByVal file As String)
-        Dim data As New DataObject(DataFormats.FileDrop, New String() {file})
+        Drop(box, New DataObject(DataFormats.FileDrop, New String() {file}))
+    End Sub
+
+    Private Sub Drop(ByVal box As TextBox, ByVal data As DataObject)
         Dim onDragDrop As MethodInfo = GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance)
         onDragDrop.Invoke(box, New Object() {New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
     End Sub
 
     Private Function Items(ByVal index As Short) As String()
         Return main.Combo1(index).Items.Cast(Of String)().ToArray()
+    End Function
+
+    ''' <summary>The books that formMain's Xls1 still holds open.</summary>
+    Private Function OpenBooks() As Integer
+        Return GetType(ExcelCreator.XlsCreator).GetField("books", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main.Xls1).Count
     End Function
 
     <Fact>
@@ -73,6 +81,10 @@ Public Class FormMainTests
         Using dialogs As New Dialogs(Dialogs.Press(DialogResult.OK))
             Drop(main.Text2, Path.Combine(folder, "in", "note.txt"))
             Assert.Equal({"EXCELﾌｧｲﾙではありません"}, dialogs.Messages)
+        End Using
+        Using dialogs As New Dialogs(Dialogs.Press(DialogResult.OK))
+            Drop(main.Text2, New DataObject(DataFormats.Text, b))
+            Assert.Empty(dialogs.Messages)
         End Using
         Assert.Equal(a, main.Text2.Text)
         Assert.Equal(3, Items(1).Length)
@@ -137,28 +149,30 @@ Public Class FormMainTests
             main.Command1(3).PerformClick()
             Assert.Equal("Excelその1の指定ｼｰﾄにはﾃﾞｰﾀがありません", dialogs.Messages(1))
         End Using
+        Assert.Equal(0, OpenBooks())
     End Sub
 
     <Fact>
     Public Sub ComparingEverySheetOfTheSameNameRenamesOnlyTheSheetsThatDiffer()
-        MakeBook(a, "S1=1,2", "S2=a;b", "Notes=1")
-        MakeBook(b, "S2=1;c", "S1=1,2", "Other=2")
+        MakeBook(a, "Empty=", "S1=1,2", "S2=a;b", "Notes=1")
+        MakeBook(b, "S2=1;c", "S1=1,2", "Other=2", "Empty=")
         OpenMain()
         Drop(main.Text1, a)
         Drop(main.Text2, b)
         main.Option1(1).Checked = True
 
-        Using dialogs As New Dialogs(Dialogs.Press(DialogResult.OK), Dialogs.Press(DialogResult.Cancel))
+        Using dialogs As New Dialogs(Dialogs.Press(DialogResult.OK), Dialogs.Press(DialogResult.OK), Dialogs.Press(DialogResult.Cancel))
             main.Command1(3).PerformClick()
-            Assert.Equal("ﾌﾞｯｸ中のｼｰﾄ内容に差異が見つかりました、ﾁｪｯｸ済みのExcelﾌｧｲﾙをｵｰﾌﾟﾝしますか", dialogs.Messages(1))
+            Assert.Equal("Excelその1の指定ｼｰﾄにはﾃﾞｰﾀがありません", dialogs.Messages(1))
+            Assert.Equal("ﾌﾞｯｸ中のｼｰﾄ内容に差異が見つかりました、ﾁｪｯｸ済みのExcelﾌｧｲﾙをｵｰﾌﾟﾝしますか", dialogs.Messages(2))
         End Using
 
         Dim copy1 = ReadBook(Copy(1, a))
         Dim copy2 = ReadBook(Copy(2, b))
-        Assert.Equal({"S1", "diff_S2", "Notes"}, SheetNames(copy1))
-        Assert.Equal({"diff_S2", "S1", "Other"}, SheetNames(copy2))
-        Assert.Equal({"", "0,0 0,1", ""}, Enumerable.Range(0, 3).Select(Function(i) String.Join(" ", YellowCells(copy1.GetSheetAt(i)))))
-        Assert.Equal({"0,0 0,1", "", ""}, Enumerable.Range(0, 3).Select(Function(i) String.Join(" ", YellowCells(copy2.GetSheetAt(i)))))
+        Assert.Equal({"Empty", "S1", "diff_S2", "Notes"}, SheetNames(copy1))
+        Assert.Equal({"diff_S2", "S1", "Other", "Empty"}, SheetNames(copy2))
+        Assert.Equal({"", "", "0,0 0,1", ""}, Enumerable.Range(0, 4).Select(Function(i) String.Join(" ", YellowCells(copy1.GetSheetAt(i)))))
+        Assert.Equal({"0,0 0,1", "", "", ""}, Enumerable.Range(0, 4).Select(Function(i) String.Join(" ", YellowCells(copy2.GetSheetAt(i)))))
     End Sub
 
     <Fact>
@@ -185,6 +199,7 @@ Public Class FormMainTests
         Assert.StartsWith("Checking ... ", main.ToolStripStatusLabel1.Text)
         Assert.Equal("Difference !", main.Command1(3).Text)
         Assert.Equal({"Data"}, SheetNames(ReadBook(Copy(1, a))))
+        Assert.Equal(0, OpenBooks())
     End Sub
 
     <Fact>
