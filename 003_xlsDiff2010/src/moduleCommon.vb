@@ -74,10 +74,10 @@ Err_proce:
 
         GetCommonDesktopDir = returnString
     End Function
-    Public Function getFileName(ByRef str_Renamed As String) As String
+    Public Function getFileName(ByRef filePath As String) As String
         ' Returns the text after the last "\" or "/", e.g. "C:\work\a.xls" and "/tmp/in/a.xls" give
         ' "a.xls"; with neither the whole string is returned.
-        getFileName = Mid(str_Renamed, Math.Max(InStrRev(str_Renamed, "\"), InStrRev(str_Renamed, "/")) + 1)
+        getFileName = Mid(filePath, Math.Max(InStrRev(filePath, "\"), InStrRev(filePath, "/")) + 1)
     End Function
 
 End Module
