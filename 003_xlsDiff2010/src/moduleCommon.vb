@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.IO
 Imports Microsoft.VisualBasic.Compatibility
 
 Module moduleCommon
@@ -43,7 +42,6 @@ Module moduleCommon
             .Filter = extstr
             .FilterIndex = 4
             If .ShowDialog() <> DialogResult.OK Then Err.Raise(32755)
-            getfile = New DirectoryInfo(.FileName).Name
             getfile = .FileName
             fileOpenDialog = True
         End With
