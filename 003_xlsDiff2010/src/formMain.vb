@@ -93,10 +93,10 @@ Friend Class formMain
 	End Sub
 
 	Public Sub fcopy(ByRef fname1 As String, ByRef fname2 As String)
-		' Results always go to the common desktop with the prefix xlsdiff1_ or xlsdiff2_. A second
+		' Results always go to the desktop with the prefix xlsdiff1_ or xlsdiff2_. A second
 		' run overwrites the first.
-		fname1 = GetCommonDesktopDir() & "\xlsdiff1_" & getFileName(Text1.Text)
-		fname2 = GetCommonDesktopDir() & "\xlsdiff2_" & getFileName(Text2.Text)
+		fname1 = GetDesktopDir() & "\xlsdiff1_" & getFileName(Text1.Text)
+		fname2 = GetDesktopDir() & "\xlsdiff2_" & getFileName(Text2.Text)
 
 		' Earlier result files may not exist, so errors from Kill are ignored. The marking is done
 		' on these copies, and the source files are only read.

@@ -58,7 +58,7 @@ Err_proce:
     ''' Asks for the per-user desktop folder (CSIDL_DESKTOPDIRECTORY), and returns Nothing if the
     ''' call fails.
     ''' </summary>
-    Public Function GetCommonDesktopDir() As String
+    Public Function GetDesktopDir() As String
         Dim szPath As New VB6.FixedLengthString(256)
         Dim returnString As String
         Dim nullChar As Short
@@ -70,7 +70,7 @@ Err_proce:
             returnString = Left(szPath.Value, nullChar - 1)
         End If
 
-        GetCommonDesktopDir = returnString
+        GetDesktopDir = returnString
     End Function
     Public Function getFileName(ByRef filePath As String) As String
         ' Returns the text after the last "\" or "/", e.g. "C:\work\a.xls" and "/tmp/in/a.xls" give
