@@ -392,7 +392,6 @@ Friend Class formMain
 
 	Private Sub formMain_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 		Dim KeyCode As Short = eventArgs.KeyCode
-		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		
 		Select Case KeyCode
 			' KeyPreview is set on the form, so Escape ends the program from any control, even
