@@ -144,12 +144,12 @@ namespace CREATOROCXLib
 	/// Dispatch interface of the control; each member is called through its DispId, so the DispId
 	/// values must match the control and must not be renumbered.
 	/// </summary>
-	[ComImport, TypeLibType((short) 0x1040), Guid("D9041482-0F3D-11D1-835E-00000E4967E3")]
+	[ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("D9041482-0F3D-11D1-835E-00000E4967E3")]
 	public interface IExcelCrtOcx
 	{
 		[DispId(-552), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void About();
-		[DispId(0x60020001), TypeLibFunc((short) 0x440), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+		[DispId(0x60020001), TypeLibFunc(TypeLibFuncFlags.FHidden | TypeLibFuncFlags.FNonBrowsable), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void Dumy([In, ComAliasName("CREATOROCXLib.XLVER")] XLVER prm1, [In, ComAliasName("CREATOROCXLib.XLCOLOR")] XLCOLOR prm2, [In, ComAliasName("CREATOROCXLib.XLFONTSTYLE")] XLFONTSTYLE prm3, [In, ComAliasName("CREATOROCXLib.XLFONTULINE")] XLFONTULINE prm4, [In, ComAliasName("CREATOROCXLib.XLLINESTYLE")] XLLINESTYLE prm5, [In, ComAliasName("CREATOROCXLib.XLPATTERN")] XLPATTERN prm6, [In, ComAliasName("CREATOROCXLib.XLBOXTYPE")] XLBOXTYPE prm7, [In, ComAliasName("CREATOROCXLib.XLPOSHORZ")] XLPOSHORZ prm8, [In, ComAliasName("CREATOROCXLib.XLPOSVERT")] XLPOSVERT prm9, [In, ComAliasName("CREATOROCXLib.XLPOSTURN")] XLPOSTURN prm10, [In, ComAliasName("CREATOROCXLib.XLPAPERSIZE")] XLPAPERSIZE prm11, [In, ComAliasName("CREATOROCXLib.XLORIENT")] XLORIENT prm12, [In, ComAliasName("CREATOROCXLib.XLERROR")] XLERROR prm13);
 		[DispId(100), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void Func2([In, MarshalAs(UnmanagedType.BStr)] string pStr, [Optional, MarshalAs(UnmanagedType.BStr)] string Ans);
@@ -228,13 +228,13 @@ namespace CREATOROCXLib
 		void Copy([MarshalAs(UnmanagedType.BStr)] string pCell = "");
 		[DispId(0xe3), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void Paste();
-		[DispId(0x3ed), TypeLibFunc((short) 0x440), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+		[DispId(0x3ed), TypeLibFunc(TypeLibFuncFlags.FHidden | TypeLibFuncFlags.FNonBrowsable), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void Double2([In] double newVal, [In] int xfno);
-		[TypeLibFunc((short) 0x440), DispId(0x3ee), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+		[TypeLibFunc(TypeLibFuncFlags.FHidden | TypeLibFuncFlags.FNonBrowsable), DispId(0x3ee), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void Long2([In] int newVal, [In] int xfno);
-		[DispId(0x3ef), TypeLibFunc((short) 0x440), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+		[DispId(0x3ef), TypeLibFunc(TypeLibFuncFlags.FHidden | TypeLibFuncFlags.FNonBrowsable), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void Str2([In, MarshalAs(UnmanagedType.BStr)] string newVal, [In] int xfno);
-		[TypeLibFunc((short) 0x440), DispId(0x3f0), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+		[TypeLibFunc(TypeLibFuncFlags.FHidden | TypeLibFuncFlags.FNonBrowsable), DispId(0x3f0), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void Value2([In, MarshalAs(UnmanagedType.Struct)] object newVal, [In] int xfno);
 		[DispId(0x67), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		void FuncV([In, MarshalAs(UnmanagedType.BStr)] string pStr, [Optional, MarshalAs(UnmanagedType.Struct)] object Ans);
@@ -253,7 +253,7 @@ namespace CREATOROCXLib
 	/// The Error event sourced from _ExcelCrtEvents; _ExcelCrtEvents_EventProvider connects each
 	/// handler to the control's connection point.
 	/// </summary>
-	[ComEventInterface(typeof(_ExcelCrtEvents), typeof(_ExcelCrtEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+	[ComEventInterface(typeof(_ExcelCrtEvents), typeof(_ExcelCrtEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
 	public interface _ExcelCrtEvents_Event
 	{
 		event _ExcelCrtEvents_ErrorEventHandler Error;
