@@ -42,7 +42,7 @@ namespace CREATOROCXLib
 			// FindConnectionPoint fails.
 			System.Guid tempGuid = new System.Guid(new byte[] { 0x84, 0x14, 0x4, 0xd9, 0x3d, 0xf, 0xd1, 0x11, 0x83, 0x5e, 0x0, 0x0, 0xe, 0x49, 0x67, 0xe3 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref tempGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 		public void add_Error(_ExcelCrtEvents_ErrorEventHandler handler)
