@@ -37,10 +37,9 @@ namespace CREATOROCXLib
 		private void Init()
 		{
 			System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
-			// The Guid is built from raw bytes in the layout the Guid byte-array constructor
-			// expects; it must name the outgoing event interface that the container exposes, or
+			// The Guid must name the outgoing event interface that the container exposes, or
 			// FindConnectionPoint fails.
-			System.Guid tempGuid = new System.Guid(new byte[] { 0x84, 0x14, 0x4, 0xd9, 0x3d, 0xf, 0xd1, 0x11, 0x83, 0x5e, 0x0, 0x0, 0xe, 0x49, 0x67, 0xe3 });
+			System.Guid tempGuid = typeof(_ExcelCrtEvents).GUID;
 			m_ConnectionPointContainer.FindConnectionPoint(ref tempGuid, out tempConnectionPoint);
 			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
